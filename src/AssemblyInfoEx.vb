@@ -1,4 +1,4 @@
-' Wraps one loaded assembly for COM callers. Init loads it from a path into a shared field, and
+' Wraps one loaded assembly for COM callers. Init loads it from a path into a field, and
 ' the reporting methods read that field to return text. Init must succeed before any reporting
 ' method is called, because they use the field without checking it. Lists come back as one string
 ' with a CRLF after each entry.
